@@ -55,7 +55,6 @@ Public Class serialPortControl
                 End If
             Loop Until finishDoFgl
             connectedFgl = False
-            RaiseEvent MessageReceived(Me, "Leaving loop")
         Catch ex As TimeoutException
             RaiseEvent MessageReceived(Me, "Error: " & ex.Message)
         Catch ex As System.IO.IOException
