@@ -7,8 +7,8 @@ Public Class Form1
     End Sub
 
     Private Sub ConnectBtn_Click(sender As Object, e As EventArgs) Handles ConnectBtn.Click
-        portControl = New serialPortControl
         Try
+            portControl = New serialPortControl
             portControl.mySerialPort.Open()
             portControl.startThread()
         Catch ex As Exception

@@ -8,8 +8,7 @@ Public Class serialPortControl
 
     Public Sub New()
         Try
-            ' A setting that fails to parse skips the remaining ones, which keep their SerialPort
-            ' defaults.
+            ' A setting that fails to parse is thrown to the caller, which reports it.
             mySerialPort = New SerialPort(Form1.PortCb.Text)
             mySerialPort.BaudRate = CInt(Form1.BaudRateCb.Text)
             mySerialPort.Parity = CInt([Enum].Parse(GetType(System.IO.Ports.Parity), Form1.ParityCb.Text, True))
@@ -23,8 +22,8 @@ Public Class serialPortControl
             mySerialPort.ReadTimeout = CInt(Form1.ReadTimeoutCb.Text)
             mySerialPort.WriteTimeout = CInt(Form1.WriteTimeoutCb.Text)
             mySerialPort.ReceivedBytesThreshold = CInt(Form1.ReceivedBytesThresholdCb.Text)
-        Catch ex As Exception
-
+        Catch ex As NotImplementedException
+            ' Mono's SerialPort has no ReceivedBytesThreshold setter; it keeps its default.
         End Try
 
 

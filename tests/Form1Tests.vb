@@ -78,13 +78,12 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub ASettingThatFailsToParseLeavesTheLaterOnesAtTheirDefaults()
+    Public Sub ASettingThatFailsToParseIsReportedAndOpensNoPort()
         Start()
         form.BaudRateCb.Text = "fast"
-        form.DataBitsCb.Text = "7"
         form.ConnectBtn.PerformClick()
-        Assert.Equal(dir & "/port", form.portControl.mySerialPort.PortName)
-        Assert.Equal(8, form.portControl.mySerialPort.DataBits)
+        Assert.StartsWith("Error: ", form.LogTb.Text)
+        Assert.Null(form.portControl)
     End Sub
 
     ' Ends a loop that is still reading before the stand-in goes.
