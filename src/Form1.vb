@@ -17,7 +17,7 @@ Public Class Form1
     End Sub
 
     Private Sub DisconnectBtn_Click(sender As Object, e As EventArgs) Handles DisconnectBtn.Click
-        If portControl IsNot Nothing Then portControl.finishDoFgl = True
+        If portControl IsNot Nothing Then portControl.finishDoFlag = True
     End Sub
 
     Private Sub portControl_MessageReceived(sender As serialPortControl, Data As String) Handles portControl.MessageReceived

@@ -1,7 +1,7 @@
 Imports System.IO.Ports
 Public Class serialPortControl
-    Public finishDoFgl As Boolean
-    Public connectedFgl As Boolean
+    Public finishDoFlag As Boolean
+    Public connectedFlag As Boolean
     Public mySerialPort As SerialPort
     Public Event MessageReceived(ByVal sender As serialPortControl, ByVal Data As String)
     Private CommThread As Threading.Thread
@@ -38,11 +38,11 @@ Public Class serialPortControl
         Dim Message As String
         Try
             Do
-                If Not connectedFgl Then
+                If Not connectedFlag Then
                     ' Raised on the background thread; handlers must marshal to the UI thread
                     ' before touching controls.
                     RaiseEvent MessageReceived(Me, ":: CONNECTED ::")
-                    connectedFgl = True
+                    connectedFlag = True
                 End If
                 ' Blocks until a newline arrives or ReadTimeout elapses; a timeout throws and ends
                 ' this thread.
@@ -52,8 +52,8 @@ Public Class serialPortControl
                 Else
                     RaiseEvent MessageReceived(Me, Message)
                 End If
-            Loop Until finishDoFgl
-            connectedFgl = False
+            Loop Until finishDoFlag
+            connectedFlag = False
         Catch ex As TimeoutException
             RaiseEvent MessageReceived(Me, "Error: " & ex.Message)
         Catch ex As System.IO.IOException
@@ -61,7 +61,7 @@ Public Class serialPortControl
         Catch ex As Exception
             RaiseEvent MessageReceived(Me, "Error: " & ex.Message)
         Finally
-            connectedFgl = False
+            connectedFlag = False
             ' Closed on every exit path, so a restart must reopen the port.
             If mySerialPort IsNot Nothing Then mySerialPort.Close()
             RaiseEvent MessageReceived(Me, "Leaving loop")

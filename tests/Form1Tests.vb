@@ -90,7 +90,7 @@ Public Class Form1Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim control = form?.portControl
         If control?.mySerialPort.IsOpen Then
-            control.finishDoFgl = True
+            control.finishDoFlag = True
             Send("bye")
             Threading.SpinWait.SpinUntil(Function() Not control.mySerialPort.IsOpen, 5000)
         End If
