@@ -11,10 +11,10 @@ Public Class serialPortControl
             ' A setting that fails to parse is thrown to the caller, which reports it.
             mySerialPort = New SerialPort(Form1.PortCb.Text)
             mySerialPort.BaudRate = CInt(Form1.BaudRateCb.Text)
-            mySerialPort.Parity = CInt([Enum].Parse(GetType(System.IO.Ports.Parity), Form1.ParityCb.Text, True))
-            mySerialPort.StopBits = CInt([Enum].Parse(GetType(System.IO.Ports.StopBits), Form1.StopBitsCb.Text, True))
+            mySerialPort.Parity = [Enum].Parse(GetType(System.IO.Ports.Parity), Form1.ParityCb.Text, True)
+            mySerialPort.StopBits = [Enum].Parse(GetType(System.IO.Ports.StopBits), Form1.StopBitsCb.Text, True)
             mySerialPort.DataBits = CInt(Form1.DataBitsCb.Text)
-            mySerialPort.Handshake = CInt([Enum].Parse(GetType(System.IO.Ports.Handshake), Form1.HandShakeCb.Text, True))
+            mySerialPort.Handshake = [Enum].Parse(GetType(System.IO.Ports.Handshake), Form1.HandShakeCb.Text, True)
             mySerialPort.DtrEnable = System.Convert.ToBoolean(Form1.DtrEnabledCb.Text)
             mySerialPort.RtsEnable = Convert.ToBoolean(Form1.RtsEnabledCb.Text)
             mySerialPort.ReadBufferSize = CInt(Form1.ReadBufferSizeTb.Text)
